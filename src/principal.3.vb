@@ -494,7 +494,7 @@ Partial Friend Class principal
                 If (res = "DRAMEREX USB Sensor Interface (VCP)" Or res = "Silicon Labs CP210x USB to UART Bridge") Then
                     ' The images are loaded from files next to the executable. A missing file
                     ' throws here.
-                    Picture_connexion_usb.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\connected.png")
+                    Picture_connexion_usb.Image = System.Drawing.Image.FromFile(Application.StartupPath & "/connected.png")
                     Picture_connexion_usb.Refresh()
                     module_port = res_port
                     Picture_connexion_encoder.Visible = True
@@ -512,7 +512,7 @@ Partial Friend Class principal
         ' An empty module_port means no matching port was found.
         If module_port = "" Then
 
-            Picture_connexion_usb.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\not connected.png")
+            Picture_connexion_usb.Image = System.Drawing.Image.FromFile(Application.StartupPath & "/not connected.png")
             Picture_connexion_usb.Refresh()
             Label_infos.Text = "Waiting for USB module connection..."
             Label_infos.Refresh()
@@ -560,7 +560,7 @@ Partial Friend Class principal
                 Label_infos.Text = ""
                 Label_infos.Refresh()
 
-                Picture_connexion_usb.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\connecting.png")
+                Picture_connexion_usb.Image = System.Drawing.Image.FromFile(Application.StartupPath & "/connecting.png")
                 Picture_connexion_usb.Refresh()
 
                 Exit Sub
@@ -572,10 +572,10 @@ Partial Friend Class principal
 
                 programmation.Enabled = True
                 lecture.Enabled = True
-                Picture_connexion_encoder.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\connected.png")
+                Picture_connexion_encoder.Image = System.Drawing.Image.FromFile(Application.StartupPath & "/connected.png")
                 Picture_connexion_encoder.Refresh()
             Else
-                Picture_connexion_encoder.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\not connected.png")
+                Picture_connexion_encoder.Image = System.Drawing.Image.FromFile(Application.StartupPath & "/not connected.png")
                 Picture_connexion_encoder.Refresh()
                 com_valide = False
 
@@ -611,7 +611,7 @@ Partial Friend Class principal
         PictureBox3.Visible = False
 
         Try
-            Picture_connexion_encoder.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\connecting1.png")
+            Picture_connexion_encoder.Image = System.Drawing.Image.FromFile(Application.StartupPath & "/connecting1.png")
             Picture_connexion_encoder.Refresh()
             Label_infos.Visible = True
 
@@ -639,7 +639,7 @@ Partial Friend Class principal
             End If
 
             ' The picture changes between probe groups only to show progress.
-            Picture_connexion_encoder.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\connecting2.png")
+            Picture_connexion_encoder.Image = System.Drawing.Image.FromFile(Application.StartupPath & "/connecting2.png")
             Picture_connexion_encoder.Refresh()
 
             If envoi_trame_echo(&HBB, &HBB) = True Then
@@ -663,7 +663,7 @@ Partial Friend Class principal
                 Return res
             End If
 
-            Picture_connexion_encoder.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\connecting3.png")
+            Picture_connexion_encoder.Image = System.Drawing.Image.FromFile(Application.StartupPath & "/connecting3.png")
             Picture_connexion_encoder.Refresh()
 
             If envoi_trame_echo(&HCC, &HCC) = True Then

@@ -273,7 +273,7 @@ Partial Class principal
 
                     'affichage de la tablature correspondant au mode setup
 
-                    Picture_connexion_encoder.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\setup.png")
+                    Picture_connexion_encoder.Image = System.Drawing.Image.FromFile(Application.StartupPath & "/setup.png")
                     Picture_connexion_encoder.Refresh()
 
                     Label_infos.BackColor = Color.LawnGreen

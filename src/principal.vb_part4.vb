@@ -468,7 +468,7 @@ Partial Friend Class principal
                 End If
                 ' FromFile raises an exception if connected_red.png is absent from the startup
                 ' folder.
-                Picture_connexion_encoder.Image = System.Drawing.Image.FromFile(Application.StartupPath + "\connected_red.png")
+                Picture_connexion_encoder.Image = System.Drawing.Image.FromFile(Application.StartupPath + "/connected_red.png")
                 Picture_connexion_encoder.Refresh()
                 lecture_codeur_programmable = False
                 attendre(0.5)
@@ -480,7 +480,7 @@ Partial Friend Class principal
                 Label_infos.Refresh()
                 attendre(1)
             End If
-            Picture_connexion_encoder.Image = System.Drawing.Image.FromFile(Application.StartupPath + "\connected_red.png")
+            Picture_connexion_encoder.Image = System.Drawing.Image.FromFile(Application.StartupPath + "/connected_red.png")
             Picture_connexion_encoder.Refresh()
             lecture_codeur_programmable = False
             attendre(0.5)

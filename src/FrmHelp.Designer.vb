@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class Form1
+Partial Class FrmHelp
     Inherits System.Windows.Forms.Form
 
     'Form overrides dispose to clean up the component list.
@@ -22,7 +22,7 @@ Partial Class Form1
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Form1))
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(FrmHelp))
         Me.Picture5 = New System.Windows.Forms.PictureBox()
         CType(Me.Picture5, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
@@ -42,14 +42,14 @@ Partial Class Form1
         Me.Picture5.TabIndex = 13
         Me.Picture5.TabStop = False
         '
-        'Form1
+        'FrmHelp
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(771, 625)
         Me.Controls.Add(Me.Picture5)
-        Me.Name = "Form1"
-        Me.Text = "Form1"
+        Me.Name = "FrmHelp"
+        Me.Text = "Help"
         CType(Me.Picture5, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
 

@@ -1,6 +1,6 @@
 ''' <summary>
 ''' The picture box, its stretched image and the window size are set in InitializeComponent.
 ''' </summary>
-Public Class Form1
+Public Class FrmHelp
 
 End Class
