@@ -232,6 +232,22 @@ Partial Class principal
         TabControl1.Enabled = True
     End Sub
 
+    ''' <summary>
+    ''' Closes the serial port and returns to detection: the next Timer1 tick starts a new
+    ''' detection pass.
+    ''' </summary>
+    Public Sub ferme_port_com()
+
+        If SerialPort1.IsOpen Then SerialPort1.Close()
+        detection_module_ok = False
+        detection_codeur_ok = False
+        Timer2.Enabled = False
+        Timer1.Enabled = True
+        page_init()
+        Picture_connexion_encoder.Visible = False
+
+    End Sub
+
     Public Sub passage_mode_setup()
 
         Try
@@ -1029,6 +1045,113 @@ Partial Class principal
         End Try
 
         Return commande_effectuee
+
+    End Function
+
+    ''' <summary>
+    ''' Sends one 6-byte frame, its payload bytes already reversed by swap, and unless
+    ''' attendre_reponse is False reads the 5-byte reply into mot_recu, as envoi_trame_IC_TW28 does:
+    ''' same debug log, wait and timeout. val_lue gets the reply's second byte back in normal bit
+    ''' order and error_lecture is False once a reply came, which is what the result tells. With
+    ''' the port closed nothing is written or read.
+    ''' </summary>
+    Private Function envoi_trame(ByVal trame_a_envoyer() As Byte, ByVal mot_recu() As Byte, Optional ByVal attendre_reponse As Boolean = True) As Boolean
+
+        val_lue = 0
+        error_lecture = True
+
+        For Each octet As Byte In trame_a_envoyer
+            debug_page.emission.AppendText(octet & vbCrLf)
+        Next
+        debug_page.emission.AppendText(vbCrLf)
+        debug_page.emission.Refresh()
+
+        Try
+            If SerialPort1.IsOpen Then SerialPort1.Write(trame_a_envoyer, 0, 6)
+            attendre(write_time)
+
+            If attendre_reponse And SerialPort1.IsOpen Then
+                SerialPort1.ReadTimeout = 200
+                SerialPort1.Read(mot_recu, 0, 5)
+
+                val_lue = swap(mot_recu(1))
+                error_lecture = False
+
+                For Each octet As Byte In mot_recu
+                    debug_page.reception.AppendText(octet & vbCrLf)
+                Next
+                debug_page.reception.AppendText(vbCrLf)
+                debug_page.reception.Refresh()
+            End If
+
+        Catch ex As TimeoutException
+            If mode_debug = True Then
+                Label_infos.BackColor = Color.Red
+                Label_infos.Text = "Error with feedback encoder link... "
+                Label_infos.Refresh()
+                attendre(1)
+                Label_infos.BackColor = Color.White
+                Label_infos.Text = ""
+                Label_infos.Refresh()
+            End If
+        End Try
+
+        Return Not error_lecture
+
+    End Function
+
+    ''' <summary>
+    ''' Sent once before the detection probes, while no ID is known yet (ID_encoder_byte is 0), so no
+    ''' encoder answers it.
+    ''' </summary>
+    Public Sub envoi_trame_init(ByVal mot_0 As Byte, ByVal mot_1 As Byte, ByVal mot_2 As Byte)
+
+        Dim mot_recu(4) As Byte
+        envoi_trame({ID_encoder_byte, mot_0, swap(mot_1), swap(mot_2), 0, 0}, mot_recu, False)
+
+    End Sub
+
+    ''' <summary>
+    ''' Sends one command to the encoder of that ID. True only when that encoder answers: the reply
+    ''' echoes the command and gives back the ID.
+    ''' </summary>
+    Public Function envoi_trame_echo(ByVal ID As Byte, ByVal commande As Byte) As Boolean
+
+        Dim mot_recu(4) As Byte
+        Return envoi_trame({ID, commande, 0, 0, 0, 0}, mot_recu) And mot_recu(0) = commande And val_lue = ID
+
+    End Function
+
+    ''' <summary>
+    ''' Reads one byte of the interface's micro-controller (&amp;HF2: the output, &amp;HFF TTL or
+    ''' &amp;H45 HTL) into val_lue.
+    ''' </summary>
+    Public Function envoi_trame_read_micropic(ByVal ID As Byte, ByVal commande As Byte) As Boolean
+
+        Dim mot_recu(4) As Byte
+        Return envoi_trame({ID, commande, 0, 0, 0, 0}, mot_recu) And mot_recu(0) = commande
+
+    End Function
+
+    ''' <summary>
+    ''' Reads one register of the connected encoder into val_lue (command code &amp;H52). True when
+    ''' the reply is good and val_lue is attendu.
+    ''' </summary>
+    Public Function envoi_trame_read(ByVal registre As Byte, ByVal attendu As Byte) As Boolean
+
+        Dim mot_recu(4) As Byte
+        Return envoi_trame({ID_encoder_byte, &H52, swap(registre), 0, 0, 0}, mot_recu) And mot_recu(0) = &H52 And val_lue = attendu
+
+    End Function
+
+    ''' <summary>
+    ''' Writes one register of the connected encoder (command code &amp;H57). True when the encoder
+    ''' acknowledges it by echoing the value.
+    ''' </summary>
+    Public Function envoi_trame_write(ByVal registre As Byte, ByVal valeur As Byte) As Boolean
+
+        Dim mot_recu(4) As Byte
+        Return envoi_trame({ID_encoder_byte, &H57, swap(registre), swap(valeur), 0, 0}, mot_recu) And mot_recu(0) = &H57 And val_lue = valeur
 
     End Function
 
