@@ -752,5 +752,75 @@ Partial Friend Class principal
 
     End Sub
 
+
+    ''' <summary>
+    ''' Same layout as init_codeur_incremental, plus the UVW count (Label2, Panel2, Text2).
+    ''' </summary>
+    Public Sub init_codeur_incremental_UVW()
+
+        init_codeur_incremental()
+        Label2.Text = "UVW:1..16"
+        Label2.Visible = True
+        Panel2.Visible = True
+        Text2.Visible = True
+
+    End Sub
+
+
+    ''' <summary>
+    ''' Same layout as init_codeur_incremental_VPD, plus the interpolation factor list. Text1 is
+    ''' not typed in: it shows disk × factor, as ComboBox1_SelectedIndexChanged computes it.
+    ''' </summary>
+    Public Sub init_codeur_incremental_INTERPOLE()
+
+        init_codeur_incremental_VPD()
+        Label1.Text = ""
+        Label4.Visible = True
+        ComboBox1.Visible = True
+        Text1.Enabled = False
+        Text1.MaxLength = 6
+
+    End Sub
+
+
+    ''' <summary>
+    ''' SSI + ABZ layout: the resolution and Z pulse of the incremental layout, and the three groups
+    ''' of the ABSOLUTE SSI tab, which is selected. Both tabs are titled with codeur_type.
+    ''' </summary>
+    Public Sub init_codeur_absolu_SSI_ABZ()
+
+        init_codeur_incremental()
+        GroupBox2.Visible = False
+
+        GroupBox5.Visible = True
+        GroupBox6.Visible = True
+        GroupBox7.Visible = True
+        Picture6.Visible = True
+        Picture7.Visible = True
+        Button_RAZ_ABS.Visible = True
+
+        TabControl1.SelectedIndex = 1
+        TabControl1.TabPages(1).Text = codeur_type
+
+        Me.Refresh()
+
+    End Sub
+
+
+    ''' <summary>
+    ''' Same layout as init_codeur_absolu_SSI_ABZ without the incremental groups; the incremental
+    ''' tab's title is empty.
+    ''' </summary>
+    Public Sub init_codeur_absolu_SSI()
+
+        init_codeur_absolu_SSI_ABZ()
+        GroupBox1.Visible = False
+        GroupBox3.Visible = False
+        TabControl1.TabPages(0).Text = ""
+
+        Me.Refresh()
+
+    End Sub
+
     
 End Class
