@@ -245,6 +245,49 @@ Partial Friend Class principal
     End Sub
 
 
+    ''' <summary>
+    ''' Writes the form's settings with the save routine of the connected encoder's family, then
+    ''' shows for one second the outcome that routine leaves in com_valide.
+    ''' </summary>
+    Private Sub programmation_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles programmation.Click
+
+        programmation.BackColor = Color.Gray
+        programmation.Refresh()
+
+        Try
+            If ID_encoder_byte = &HAA Or ID_encoder_byte = &HAB Or ID_encoder_byte = &HAC Or ID_encoder_byte = &HCC Or ID_encoder_byte = &HCD Then
+                save_codeur_incremental_programmable_IC_MU()
+            End If
+            If ID_encoder_byte = &HBB Or ID_encoder_byte = &HBC Or ID_encoder_byte = &HBD Then
+                save_codeur_absolu_SSI_programmable_IC_MU()
+            End If
+            If ID_encoder_byte = &HDD Then
+                save_codeur_incremental_programmable_IC_TW28()
+            End If
+        Catch ex As Exception
+            ' A field that is not a number stops the save routine part way.
+            com_valide = False
+        End Try
+
+        If com_valide = True Then
+            Label_infos.BackColor = Color.LawnGreen
+            Label_infos.Text = "Encoder programming complete"
+        Else
+            Label_infos.BackColor = Color.Red
+            Label_infos.Text = "Problem when programming Encoder"
+        End If
+        Label_infos.Refresh()
+        attendre(1)
+        Label_infos.BackColor = Color.White
+        Label_infos.Text = ""
+        Label_infos.Refresh()
+
+        programmation.BackColor = Color.WhiteSmoke
+        programmation.Refresh()
+
+    End Sub
+
+
     Sub lecture_fichier_parametres()
 
         Dim line_file(10) As String

@@ -222,6 +222,7 @@ Partial Class principal
         If KeyCode = Keys.F12 Then
 
             mode_debug = True
+            debug_page.Show()
         End If
 
     End Sub
