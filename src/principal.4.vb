@@ -1107,8 +1107,7 @@ Partial Class principal
     ''' </summary>
     Public Sub envoi_trame_init(ByVal mot_0 As Byte, ByVal mot_1 As Byte, ByVal mot_2 As Byte)
 
-        Dim mot_recu(4) As Byte
-        envoi_trame({ID_encoder_byte, mot_0, swap(mot_1), swap(mot_2), 0, 0}, mot_recu, False)
+        envoi_trame({ID_encoder_byte, mot_0, swap(mot_1), swap(mot_2), 0, 0}, Nothing, False)
 
     End Sub
 
