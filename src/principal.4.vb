@@ -1013,8 +1013,13 @@ Partial Class principal
             If SerialPort1.IsOpen Then SerialPort1.Write(trame_a_envoyer, 0, 6)  'envoi de la trame de 6 octets
             attendre(write_time)
 
-            If SerialPort1.IsOpen Then SerialPort1.ReadTimeout = 200 'attente de moins de 200ms avant de lever un timeout pour la réponse complete du codeur
-            If SerialPort1.IsOpen Then SerialPort1.Read(mot_recu, 0, 5)  'lecture bloquante des 5 octets de la réponse du codeur
+            If SerialPort1.IsOpen Then SerialPort1.ReadTimeout = 200 'attente de moins de 200ms avant de lever un timeout pour chaque morceau de la réponse du codeur
+            Dim nb_lus As Integer = 0  'la réponse peut arriver en plusieurs morceaux : lecture bloquante jusqu'aux 5 octets, ou jusqu'à ce que le port ne rende plus rien
+            Dim morceau As Integer = 1
+            While SerialPort1.IsOpen And morceau > 0 And nb_lus < 5
+                morceau = SerialPort1.Read(mot_recu, nb_lus, 5 - nb_lus)
+                nb_lus += morceau
+            End While
 
             ' Only the first two reply bytes are checked: the command code echoed back, then the
             ' last payload byte still in its reversed form.
@@ -1051,10 +1056,10 @@ Partial Class principal
 
     ''' <summary>
     ''' Sends one 6-byte frame, its payload bytes already reversed by swap, and unless
-    ''' attendre_reponse is False reads the 5-byte reply into mot_recu, as envoi_trame_IC_TW28 does:
-    ''' same debug log, wait and timeout. val_lue gets the reply's second byte back in normal bit
-    ''' order and error_lecture is False once a reply came, which is what the result tells. With
-    ''' the port closed nothing is written or read.
+    ''' attendre_reponse is False reads the 5-byte reply, whole even if it comes in pieces, into
+    ''' mot_recu, as envoi_trame_IC_TW28 does: same debug log, wait and timeout. val_lue gets the
+    ''' reply's second byte back in normal bit order and error_lecture is False once a reply came,
+    ''' which is what the result tells. With the port closed nothing is written or read.
     ''' </summary>
     Private Function envoi_trame(ByVal trame_a_envoyer() As Byte, ByVal mot_recu() As Byte, Optional ByVal attendre_reponse As Boolean = True) As Boolean
 
@@ -1073,7 +1078,12 @@ Partial Class principal
 
             If attendre_reponse And SerialPort1.IsOpen Then
                 SerialPort1.ReadTimeout = 200
-                SerialPort1.Read(mot_recu, 0, 5)
+                Dim nb_lus As Integer = 0
+                Dim morceau As Integer = 1
+                While morceau > 0 And nb_lus < 5
+                    morceau = SerialPort1.Read(mot_recu, nb_lus, 5 - nb_lus)
+                    nb_lus += morceau
+                End While
 
                 val_lue = swap(mot_recu(1))
                 error_lecture = False

@@ -10,6 +10,8 @@
 '   &H52 register: answer the register;  &H57 register value: store it, answer the value
 '   &HB5 &HF8 a b value: store the value at TW28 address a b, answer it
 '   &HB5 &HE0 a b x: answer the value stored at TW28 address a b
+' With "pieces" as second argument, each reply comes in two pieces, its first byte 300 ms
+' before the rest, as a USB link may deliver it.
 ' Registers hold plausible factory values at start: 1024 lines, 90 degrees Z pulse, EUROPE
 ' layout (register &HE bit 5), UVW 4, SSI 13 bits Gray, TTL output; for the TW28 a 1024-line
 ' disk (code 2 at 6 2) interpolated 100 times.
@@ -31,6 +33,7 @@ Module encoder
 
     Sub Main(ByVal args As String())
         Dim ID As Byte = Convert.ToByte(args(0).Replace("&H", ""), 16)
+        Dim en_morceaux As Boolean = args.Length > 1 AndAlso args(1) = "pieces"
 
         registres(&HE) = &H20
         registres(&H11) = If(ID = &HBB, CByte(6), CByte(5))
@@ -87,7 +90,15 @@ Module encoder
                     Continue While
             End Select
 
-            sortie_standard.Write(New Byte() {commande, swap(reponse), 0, 0, 0}, 0, 5)
+            Dim reponse_trame As Byte() = {commande, swap(reponse), 0, 0, 0}
+            If en_morceaux Then
+                sortie_standard.Write(reponse_trame, 0, 1)
+                sortie_standard.Flush()
+                Threading.Thread.Sleep(300)
+                sortie_standard.Write(reponse_trame, 1, 4)
+            Else
+                sortie_standard.Write(reponse_trame, 0, 5)
+            End If
             sortie_standard.Flush()
         End While
     End Sub

@@ -112,6 +112,19 @@ Public Class LiaisonSerieTests
     End Sub
 
     <Fact>
+    Public Sub Reads_the_interpolated_encoder_whose_replies_come_in_pieces()
+        p.Brancher("DD", True)
+        Try
+            p.Sur(Sub(f)
+                      Assert.Equal("100", f.ComboBox1.SelectedItem)
+                      Assert.Equal("102400", f.Text1.Text)
+                  End Sub)
+        Finally
+            p.Debrancher()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Unplugged_the_program_waits_and_finds_the_encoder_again()
         p.Brancher("AA")
         Assert.True(p.Debrancher())

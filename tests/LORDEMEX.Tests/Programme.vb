@@ -49,9 +49,12 @@ Public Class Programme
         Return False
     End Function
 
-    ''' <summary>Plugs the stand-in encoder of that ID in and waits until the program has read it.</summary>
-    Public Sub Brancher(ByVal id As String)
-        Dim info As New ProcessStartInfo("bash", """" & Path.Combine(racine, "stubs", "plug-encoder") & """ " & id)
+    ''' <summary>
+    ''' Plugs the stand-in encoder of that ID in, its replies in pieces if asked, and waits until
+    ''' the program has read it.
+    ''' </summary>
+    Public Sub Brancher(ByVal id As String, Optional ByVal en_morceaux As Boolean = False)
+        Dim info As New ProcessStartInfo("bash", """" & Path.Combine(racine, "stubs", "plug-encoder") & """ " & id & If(en_morceaux, " pieces", ""))
         info.UseShellExecute = False
         info.EnvironmentVariables("LORDEMEX_SERIAL_PORTS") = dossier_ports
         branchement = Process.Start(info)
