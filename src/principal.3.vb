@@ -119,10 +119,9 @@ Partial Friend Class principal
         SaveFileDialog1.Filter = "DRAMEREX Files (*.dramerex*)|*.dramerex"
         If SaveFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             If detection_codeur_ok Then
-                save_fichier_parametres()
-                ' TextBox1 serves as the buffer built by save_fichier_parametres. False overwrites
-                ' any existing file instead of appending.
-                My.Computer.FileSystem.WriteAllText(SaveFileDialog1.FileName, TextBox1.Text, False)
+                ' TextBox1 serves as the buffer built by save_fichier_parametres, written only when
+                ' it was built whole. False overwrites any existing file instead of appending.
+                If save_fichier_parametres() Then My.Computer.FileSystem.WriteAllText(SaveFileDialog1.FileName, TextBox1.Text, False)
             Else
                 MsgBox("Please connect an appropriate DRAMEREX Encoder before saving a file.")
             End If
@@ -415,7 +414,7 @@ Partial Friend Class principal
 
     End Sub
 
-    Sub save_fichier_parametres()
+    Function save_fichier_parametres() As Boolean
 
         ' The ID is written in decimal, so &HAA becomes "170" and &HDD becomes "221".
         ' lecture_fichier_parametres relies on this numeric first line.
@@ -464,8 +463,8 @@ Partial Friend Class principal
 
                 If ID_encoder_byte = &HDD Then
                     ' With no item selected, SelectedItem is Nothing and this line throws. The
-                    ' Catch below then shows the save error, and the lines written so far stay in
-                    ' TextBox1.
+                    ' Catch below then shows the save error and the result is False, so that no
+                    ' file is written.
                     TextBox1.AppendText(ComboBox1.SelectedItem.tostring & Chr(13) & Chr(10))
                 End If
 
@@ -497,6 +496,7 @@ Partial Friend Class principal
             End If
 
             Me.Refresh()
+            save_fichier_parametres = True
 
         Catch ex As Exception
             Label_infos.BackColor = Color.Red
@@ -509,7 +509,7 @@ Partial Friend Class principal
         Label_infos.Text = ""
         Me.Refresh()
 
-    End Sub
+    End Function
 
     ''' <summary>
     ''' Returns True for the first serial port whose WMI Description matches either interface name,

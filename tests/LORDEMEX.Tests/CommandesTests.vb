@@ -154,6 +154,19 @@ Public Class CommandesTests
     End Sub
 
     <Fact>
+    Public Sub Save_As_writes_no_file_when_no_interpolation_is_chosen()
+        p.Brancher("DD")
+        Try
+            Dim fichier As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".dramerex")
+            p.Sur(Sub(f) f.ComboBox1.SelectedIndex = -1)
+            p.Choisir_fichier(Sub(f) f.menu_1_sub_1.PerformClick(), fichier)
+            Assert.False(File.Exists(fichier))
+        Finally
+            p.Debrancher()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub A_file_of_no_known_encoder_is_refused_and_leaves_the_form()
         p.Sur(Sub(f)
                   f.Text1.Text = "1000"

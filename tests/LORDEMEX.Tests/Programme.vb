@@ -84,18 +84,38 @@ Public Class Programme
     ''' </summary>
     Friend Function Fermer_message(ByVal action As Action(Of principal)) As String
         Dim appel As IAsyncResult = Fenetre.BeginInvoke(Sub() action(Fenetre))
-        Dim boite As Form = Nothing
-        Dim fin As DateTime = DateTime.Now.AddSeconds(30)
-        While boite Is Nothing AndAlso DateTime.Now < fin
-            Thread.Sleep(50)
-            boite = Sur(Function(f) Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(o) o.GetType().Name = "MessageBoxForm"))
-        End While
-        Assert.NotNull(boite)
+        Dim boite As Form = Fenetre_ouverte("MessageBoxForm")
         ' Mono's message box keeps its text in this field.
         Dim texte As String = CStr(boite.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(boite))
         Sur(Sub(f) boite.Close())
         Fenetre.EndInvoke(appel)
         Return texte
+    End Function
+
+    ''' <summary>
+    ''' Runs action on the program's thread and, in the file dialog it opens, chooses fichier as the
+    ''' user would: the name typed in, then Save or Open.
+    ''' </summary>
+    Friend Sub Choisir_fichier(ByVal action As Action(Of principal), ByVal fichier As String)
+        Dim appel As IAsyncResult = Fenetre.BeginInvoke(Sub() action(Fenetre))
+        Dim dialogue As Form = Fenetre_ouverte("DialogForm")
+        ' In Mono's file dialog the file name box is the combo box of tab index 1.
+        Sur(Sub(f)
+                dialogue.Controls.OfType(Of ComboBox)().First(Function(c) c.TabIndex = 1).Text = fichier
+                CType(dialogue.AcceptButton, Button).PerformClick()
+            End Sub)
+        Fenetre.EndInvoke(appel)
+    End Sub
+
+    Private Function Fenetre_ouverte(ByVal type As String) As Form
+        Dim fenetre_trouvee As Form = Nothing
+        Dim fin As DateTime = DateTime.Now.AddSeconds(30)
+        While fenetre_trouvee Is Nothing AndAlso DateTime.Now < fin
+            Thread.Sleep(50)
+            fenetre_trouvee = Sur(Function(f) Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(o) o.GetType().Name = type))
+        End While
+        Assert.NotNull(fenetre_trouvee)
+        Return fenetre_trouvee
     End Function
 
 End Class
