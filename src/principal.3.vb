@@ -291,7 +291,7 @@ Partial Friend Class principal
 
         Dim line_file(10) As String
 
-        For i As Integer = 0 To TextBox1.Lines.Length() - 1
+        For i As Integer = 0 To Math.Min(TextBox1.Lines.Length(), line_file.Length) - 1
             line_file(i) = TextBox1.Lines(i)
         Next
 

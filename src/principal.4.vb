@@ -336,6 +336,9 @@ Partial Class principal
             programmation.Enabled = True
             lecture.Enabled = True
             TabControl1.Enabled = True
+            ' Setup mode accepted but its page not shown: leave it again, as a second call does.
+            If mode_setup = True Then reconnect()
+            MsgBox("Setup mode error.")
         End Try
 
     End Sub
