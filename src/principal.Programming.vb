@@ -1,5 +1,4 @@
 Partial Friend Class principal
-    Inherits System.Windows.Forms.Form
 
 #Region "Code programmation codeur"
 #Region "lecture codeur programmable"

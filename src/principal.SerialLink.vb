@@ -1,7 +1,6 @@
 Imports System.IO.Ports
 Imports System.Threading
 Partial Class principal
-    Inherits System.Windows.Forms.Form
 
 
     ''' <summary>
@@ -139,7 +138,6 @@ Partial Class principal
             debug_page.spy.Refresh()
 
 
-        Else
         End If
 
 
@@ -385,7 +383,7 @@ Partial Class principal
 
 
         For i = 1 To Len(hexa)
-            DEC = DEC + CType(tab_hexa(i) * 16 ^ (i - 1), Byte)
+            DEC = DEC + tab_hexa(i) * 16 ^ (i - 1)
         Next
 
         Return DEC
@@ -848,7 +846,7 @@ Partial Class principal
         ' The value written is four times mot, split into two bytes by greedy bit tests. Example:
         ' mot = 1000 gives 4000 = &H0FA0, so MSB = &H0F (15) and LSB = &HA0 (160).
         i = 2 * 2 * mot  'register 16 bits
-        puissance_de_2 = CType(i - 2 ^ 15, Long) 'on teste 32768
+        puissance_de_2 = i - 2 ^ 15 'on teste 32768
         If puissance_de_2 >= 0 Then
             power_2(15) = 1
             i = i - 2 ^ 15
@@ -856,7 +854,7 @@ Partial Class principal
             power_2(15) = 0
         End If
 
-        puissance_de_2 = CType(i - 2 ^ 14, Long) 'on teste 16384
+        puissance_de_2 = i - 2 ^ 14 'on teste 16384
         If puissance_de_2 >= 0 Then
             power_2(14) = 1
             i = i - 2 ^ 14
@@ -864,7 +862,7 @@ Partial Class principal
             power_2(14) = 0
         End If
 
-        puissance_de_2 = CType(i - 2 ^ 13, Long) 'on teste 8192
+        puissance_de_2 = i - 2 ^ 13 'on teste 8192
         If puissance_de_2 >= 0 Then
             power_2(13) = 1
             i = i - 2 ^ 13
@@ -872,7 +870,7 @@ Partial Class principal
             power_2(13) = 0
         End If
 
-        puissance_de_2 = CType(i - 2 ^ 12, Long) 'on teste 4096
+        puissance_de_2 = i - 2 ^ 12 'on teste 4096
         If puissance_de_2 >= 0 Then
             power_2(12) = 1
             i = i - 2 ^ 12
@@ -880,7 +878,7 @@ Partial Class principal
             power_2(12) = 0
         End If
 
-        puissance_de_2 = CType(i - 2 ^ 11, Long) 'on teste 2048
+        puissance_de_2 = i - 2 ^ 11 'on teste 2048
         If puissance_de_2 >= 0 Then
             power_2(11) = 1
             i = i - 2 ^ 11
@@ -888,7 +886,7 @@ Partial Class principal
             power_2(11) = 0
         End If
 
-        puissance_de_2 = CType(i - 2 ^ 10, Long) 'on teste 1024
+        puissance_de_2 = i - 2 ^ 10 'on teste 1024
         If puissance_de_2 >= 0 Then
             power_2(10) = 1
             i = i - 2 ^ 10
@@ -896,7 +894,7 @@ Partial Class principal
             power_2(10) = 0
         End If
 
-        puissance_de_2 = CType(i - 2 ^ 9, Long) 'on teste 512
+        puissance_de_2 = i - 2 ^ 9 'on teste 512
         If puissance_de_2 >= 0 Then
             power_2(9) = 1
             i = i - 2 ^ 9
@@ -904,7 +902,7 @@ Partial Class principal
             power_2(9) = 0
         End If
 
-        puissance_de_2 = CType(i - 2 ^ 8, Long) 'on teste 256
+        puissance_de_2 = i - 2 ^ 8 'on teste 256
         If puissance_de_2 >= 0 Then
             power_2(8) = 1
             i = i - 2 ^ 8
@@ -912,7 +910,7 @@ Partial Class principal
             power_2(8) = 0
         End If
 
-        puissance_de_2 = CType(i - 2 ^ 7, Long) 'on teste 128
+        puissance_de_2 = i - 2 ^ 7 'on teste 128
         If puissance_de_2 >= 0 Then
             power_2(7) = 1
             i = i - 2 ^ 7
@@ -920,7 +918,7 @@ Partial Class principal
             power_2(7) = 0
         End If
 
-        puissance_de_2 = CType(i - 2 ^ 6, Long) 'on teste 64
+        puissance_de_2 = i - 2 ^ 6 'on teste 64
         If puissance_de_2 >= 0 Then
             power_2(6) = 1
             i = i - 2 ^ 6
@@ -928,7 +926,7 @@ Partial Class principal
             power_2(6) = 0
         End If
 
-        puissance_de_2 = CType(i - 2 ^ 5, Long) 'on teste 32
+        puissance_de_2 = i - 2 ^ 5 'on teste 32
         If puissance_de_2 >= 0 Then
             power_2(5) = 1
             i = i - 2 ^ 5
@@ -936,7 +934,7 @@ Partial Class principal
             power_2(5) = 0
         End If
 
-        puissance_de_2 = CType(i - 2 ^ 4, Long) 'on teste 16
+        puissance_de_2 = i - 2 ^ 4 'on teste 16
         If puissance_de_2 >= 0 Then
             power_2(4) = 1
             i = i - 2 ^ 4
@@ -944,7 +942,7 @@ Partial Class principal
             power_2(4) = 0
         End If
 
-        puissance_de_2 = CType(i - 2 ^ 3, Long) 'on teste 8
+        puissance_de_2 = i - 2 ^ 3 'on teste 8
         If puissance_de_2 >= 0 Then
             power_2(3) = 1
             i = i - 2 ^ 3
@@ -952,7 +950,7 @@ Partial Class principal
             power_2(3) = 0
         End If
 
-        puissance_de_2 = CType(i - 2 ^ 2, Long) 'on teste 4
+        puissance_de_2 = i - 2 ^ 2 'on teste 4
         If puissance_de_2 >= 0 Then
             power_2(2) = 1
             i = i - 2 ^ 2
@@ -960,7 +958,7 @@ Partial Class principal
             power_2(2) = 0
         End If
 
-        puissance_de_2 = CType(i - 2 ^ 1, Long) 'on teste 2
+        puissance_de_2 = i - 2 ^ 1 'on teste 2
         If puissance_de_2 >= 0 Then
             power_2(1) = 1
             i = i - 2 ^ 1
@@ -968,7 +966,7 @@ Partial Class principal
             power_2(1) = 0
         End If
 
-        puissance_de_2 = CType(i - 2 ^ 0, Long) 'on teste 1
+        puissance_de_2 = i - 2 ^ 0 'on teste 1
         If puissance_de_2 >= 0 Then
             power_2(0) = 1
             i = i - 2 ^ 0
@@ -977,8 +975,8 @@ Partial Class principal
         End If
 
 
-        LSB = CType((power_2(7) * 2 ^ 7 + power_2(6) * 2 ^ 6 + power_2(5) * 2 ^ 5 + power_2(4) * 2 ^ 4 + power_2(3) * 2 ^ 3 + power_2(2) * 2 ^ 2 + power_2(1) * 2 ^ 1 + power_2(0) * 2 ^ 0), Byte)
-        MSB = CType((power_2(15) * 2 ^ 7 + power_2(14) * 2 ^ 6 + power_2(13) * 2 ^ 5 + power_2(12) * 2 ^ 4 + power_2(11) * 2 ^ 3 + power_2(10) * 2 ^ 2 + power_2(9) * 2 ^ 1 + power_2(8) * 2 ^ 0), Byte)
+        LSB = power_2(7) * 2 ^ 7 + power_2(6) * 2 ^ 6 + power_2(5) * 2 ^ 5 + power_2(4) * 2 ^ 4 + power_2(3) * 2 ^ 3 + power_2(2) * 2 ^ 2 + power_2(1) * 2 ^ 1 + power_2(0) * 2 ^ 0
+        MSB = power_2(15) * 2 ^ 7 + power_2(14) * 2 ^ 6 + power_2(13) * 2 ^ 5 + power_2(12) * 2 ^ 4 + power_2(11) * 2 ^ 3 + power_2(10) * 2 ^ 2 + power_2(9) * 2 ^ 1 + power_2(8) * 2 ^ 0
 
 
     End Sub

@@ -4,7 +4,6 @@ Imports System.Drawing
 
 
 Partial Friend Class principal
-    Inherits System.Windows.Forms.Form
 
     Public WithEvents Picture7 As System.Windows.Forms.PictureBox
     Public WithEvents Picture6 As System.Windows.Forms.PictureBox
@@ -547,7 +546,7 @@ Partial Friend Class principal
 
             Next
 
-        Catch ManagementException As ManagementException
+        Catch ex As ManagementException
             End
 
         End Try
